@@ -239,16 +239,16 @@ Public Class DoublePage
             Case 0
                 ' Page IDs are file names without extension: base path "C:\scans" and ID
                 ' "0007" give "C:\scans\0007.jpg".
-                strReturnPath = strBasePath & "\" & Me.LeftPageID & ".jpg"
+                strReturnPath = IO.Path.Combine(strBasePath, Me.LeftPageID & ".jpg")
             Case 1
-                strReturnPath = strBasePath & "\" & Me.RightPageID & ".jpg"
+                strReturnPath = IO.Path.Combine(strBasePath, Me.RightPageID & ".jpg")
         End Select
 
         ' Any miss falls back to the icon, including an iLeftRight other than 0 or 1, which
         ' leaves the path empty so File.Exists returns False. The result is never empty, so
         ' callers cannot tell a missing scan from a found one by the returned path alone.
         If Not File.Exists(strReturnPath) Then
-            strReturnPath = My.Application.Info.DirectoryPath & "\icon.png"
+            strReturnPath = IO.Path.Combine(My.Application.Info.DirectoryPath, "icon.png")
         End If
 
         Return strReturnPath

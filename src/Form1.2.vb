@@ -107,7 +107,7 @@ Partial Public Class Form1
                     ' The change is saved to bookdata.xml on every keypress, before the thumbnail
                     ' is rebuilt. A failure loading the thumbnail files therefore still leaves the
                     ' new value on disk.
-                    m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+                    m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
                     Using aLeftBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 0)), aRightBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 1))
                         ' Removing and then adding under the same key lets the list item keep its
                         ' key while showing the rebuilt composite.
@@ -126,7 +126,7 @@ Partial Public Class Form1
                 If currentPageInfo.SingleFirstPage = False Then
                     Dim iCurrentVal As Integer = currentPageInfo.RightPageVerticalOffset
                     currentPageInfo.RightPageVerticalOffset = iCurrentVal - 20
-                    m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+                    m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
                     Using aLeftBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 0)), aRightBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 1))
                         ImageList1.Images.RemoveByKey(CStr(ListView1.SelectedIndices(0)))
                         ImageList1.Images.Add(CStr(ListView1.SelectedIndices(0)), CreateImageForImageList(aLeftBitmapFile, aRightBitmapFile, False, currentPageInfo.FullHeightRight, currentPageInfo.RightPageVerticalOffset, currentPageInfo.RightPageRotationAngle, currentPageInfo.DoublePageMode))
@@ -143,7 +143,7 @@ Partial Public Class Form1
                 If currentPageInfo.SingleFirstPage = False Then
                     Dim iCurrentVal As Integer = currentPageInfo.RightPageRotationAngle
                     currentPageInfo.RightPageRotationAngle = iCurrentVal - 1
-                    m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+                    m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
 
                     Using aLeftBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 0)), aRightBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 1))
                         ImageList1.Images.RemoveByKey(CStr(ListView1.SelectedIndices(0)))
@@ -161,7 +161,7 @@ Partial Public Class Form1
                 If currentPageInfo.SingleFirstPage = False Then
                     Dim iCurrentVal As Integer = currentPageInfo.RightPageRotationAngle
                     currentPageInfo.RightPageRotationAngle = iCurrentVal + 1
-                    m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+                    m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
 
                     Using aLeftBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 0)), aRightBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 1))
                         ImageList1.Images.RemoveByKey(CStr(ListView1.SelectedIndices(0)))
@@ -433,7 +433,7 @@ Partial Public Class Form1
             ' and one in the book folder. The returned page id is what ties them together. The
             ' thumbnail is written first, so if the full-size save throws, it is left behind and
             ' the ByRef outputs stay unchanged.
-            aThumbnailBitmap.Save(m_strBookThumbPath & "\" & strPageIDent & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            aThumbnailBitmap.Save(IO.Path.Combine(m_strBookThumbPath, strPageIDent & ".jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
 
             Dim signalsByIntensity(255) As Int32
             Dim totalNumberOfSignals As Int32 = 0
@@ -491,7 +491,7 @@ Partial Public Class Form1
 
         ' Quality is passed as a Long (99L), the type the JPEG encoder expects for this parameter.
         ' The thumbnail above is saved with default quality instead.
-        aBitmap.Save(m_strBookDataPath & "\" & strPageIDent & ".jpg", myImageCodecInfo, myEncoderParameters)
+        aBitmap.Save(IO.Path.Combine(m_strBookDataPath, strPageIDent & ".jpg"), myImageCodecInfo, myEncoderParameters)
 
         strPageIdentifier = strPageIDent
         bImageIsBlackAndWhite = bIsBlack
@@ -507,37 +507,37 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub AddBitmapToBook_AddFirstScan_RightSideMode(strPageIdentifier As String, iWidth As Int32, iHeight As Int32, bIsBlackWhite As Boolean)
         m_BookData.AddFirstScan(2, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
-        m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+        m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
     End Sub
 
     Private Sub AddBitmapToBook_AddFirstScan_LeftSideMode(strPageIdentifier As String, iWidth As Int32, iHeight As Int32, bIsBlackWhite As Boolean)
         m_BookData.AddFirstScan(1, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
-        m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+        m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
     End Sub
 
     Private Sub AddBitmapToBook_AddFirstScan(strPageIdentifier As String, iWidth As Int32, iHeight As Int32, bIsBlackWhite As Boolean)
         m_BookData.AddFirstScan(0, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
-        m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+        m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
     End Sub
 
 
     Private Sub AddBitmapToBook_InsertScanAtPosition_RightSideMode(ByVal iPosition As Int32, strPageIdentifier As String, iWidth As Int32, iHeight As Int32, bIsBlackWhite As Boolean)
         m_BookData.InserScanAtPosition(2, iPosition, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
-        m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+        m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
     End Sub
 
     Private Sub AddBitmapToBook_InsertScanAtPosition_LeftSideMode(ByVal iPosition As Int32, strPageIdentifier As String, iWidth As Int32, iHeight As Int32, bIsBlackWhite As Boolean)
         m_BookData.InserScanAtPosition(1, iPosition, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
-        m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+        m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
     End Sub
 
     Private Sub AddBitmapToBook_InsertScanAtPosition(ByVal iPosition As Int32, strPageIdentifier As String, iWidth As Int32, iHeight As Int32, bIsBlackWhite As Boolean)
         m_BookData.InserScanAtPosition(0, iPosition, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
-        m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+        m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
     End Sub
 
     Private Sub AddBitmapToBook_AppendScanAtEndOfList_RightSideMode(ByVal strPageIdentifier As String, iWidth As Int32, iHeight As Int32, bIsBlackWhite As Boolean)
         m_BookData.AppendScan(2, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
-        m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+        m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
     End Sub
 End Class

@@ -41,7 +41,7 @@ Partial Public Class Form1
         m_BookData.AppendScan(left, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
         ' bookdata.xml is rewritten after every single append, so the file on disk follows each
         ' scan.
-        m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+        m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
 
     End Sub
 
@@ -51,7 +51,7 @@ Partial Public Class Form1
 
         Dim left As Integer = 0
         m_BookData.AppendScan(left, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
-        m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+        m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
 
     End Sub
 
@@ -558,7 +558,7 @@ Partial Public Class Form1
                     Dim mRotateRight As New Drawing2D.Matrix()
                     mRotateRight.RotateAt(CSng(aPage.EditRotation_Right / 10), New Point(CInt(aPage.FullWidthRight / 2), CInt(aPage.FullHeightRight / 2)))
                     mRotateRight.Translate(CSng(aPage.EditHorizontalOffset_Right), CSng(aPage.EditVerticalOffset_Right))
-                    Dim dFaktorRight As Double = (CDbl(aPage.EditScale_Left + 100) / 100)
+                    Dim dFaktorRight As Double = (CDbl(aPage.EditScale_Right + 100) / 100)
                     mRotateRight.Scale(CSng(dFaktorRight), CSng(dFaktorRight))
                     g2.Transform = mRotateRight
                     g2.DrawImage(bmpRight, rectDest, bmpRight.GetBounds(GraphicsUnit.Pixel), GraphicsUnit.Pixel)

@@ -115,7 +115,7 @@ Partial Public Class Form1
 
         m_BookData = New clsBook
         m_BookData.SetBookDataPath(Me.m_strBookDataPath)
-        m_BookData.Load(Me.m_strBookDataPath & "\bookdata.xml")
+        m_BookData.Load(IO.Path.Combine(Me.m_strBookDataPath, "bookdata.xml"))
 
         Me.ListView1.TileSize = New Size(280, 120)
 
@@ -144,7 +144,7 @@ Partial Public Class Form1
 
             Dim dp As DoublePage
             ' Only reached when the list has at least one item, so Count - 1 is a valid index.
-            dp = Me.m_BookData.PagesList.Item(Me.ListView1.Items.Count - 1)
+            dp = Me.m_BookData.PagesList(Me.ListView1.Items.Count - 1)
 
             If Me.ListView1.SelectedItems.Count = 0 Then
 
@@ -169,7 +169,7 @@ Partial Public Class Form1
             Else
 
                 Dim dpSelectedCur As DoublePage
-                dpSelectedCur = Me.m_BookData.PagesList.Item(Me.ListView1.SelectedIndices(0))
+                dpSelectedCur = Me.m_BookData.PagesList(Me.ListView1.SelectedIndices(0))
 
                 If Me.RB_ScanLeftPagesOnly.Checked Then
                     If dpSelectedCur.LeftPagePresent Then
@@ -212,7 +212,7 @@ Partial Public Class Form1
     Public Sub InitBookPath()
 
         Dim strBookPath As String = ""
-        strBookPath = Environment.GetEnvironmentVariable("APPDATA") & "\SceyeKaufbuch"
+        strBookPath = IO.Path.Combine(Environment.GetEnvironmentVariable("APPDATA"), "SceyeKaufbuch")
 
         If Not Directory.Exists(strBookPath) Then
             Try
@@ -222,16 +222,16 @@ Partial Public Class Form1
             End Try
         End If
 
-        If Not Directory.Exists(strBookPath & "\thumbs") Then
+        If Not Directory.Exists(IO.Path.Combine(strBookPath, "thumbs")) Then
             Try
-                Directory.CreateDirectory(strBookPath & "\thumbs")
+                Directory.CreateDirectory(IO.Path.Combine(strBookPath, "thumbs"))
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "Fehler")
             End Try
         End If
 
 
-        Me.m_strBookThumbPath = strBookPath & "\thumbs"
+        Me.m_strBookThumbPath = IO.Path.Combine(strBookPath, "thumbs")
         Me.m_strBookDataPath = strBookPath
 
     End Sub
@@ -434,7 +434,7 @@ Partial Public Class Form1
 
                 m_BookData = New clsBook
                 m_BookData.SetBookDataPath(Me.m_strBookDataPath)
-                m_BookData.Load(Me.m_strBookDataPath & "\bookdata.xml")
+                m_BookData.Load(IO.Path.Combine(Me.m_strBookDataPath, "bookdata.xml"))
 
                 Me.TextBox1.Text = ""
             End If
@@ -499,7 +499,7 @@ Partial Public Class Form1
                     pt.AddFile(sf)
                     ' A fresh GUID folder per file keeps the split results of different files
                     ' apart.
-                    Dim strTempFolder As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & Guid.NewGuid.ToString
+                    Dim strTempFolder As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, Guid.NewGuid.ToString)
                     pt.TargetFolder = strTempFolder
                     pt.Task = "splittiff"
 
@@ -543,7 +543,7 @@ Partial Public Class Form1
                     Dim pt As clsPdfTask
                     pt = New clsPdfTask
                     pt.AddFile(sf)
-                    Dim strTempFolder As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & Guid.NewGuid.ToString
+                    Dim strTempFolder As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, Guid.NewGuid.ToString)
                     pt.TargetFolder = strTempFolder
                     pt.TargetFilename = "page.tif"
                     pt.AddOption("JPG")
@@ -615,7 +615,7 @@ Partial Public Class Form1
 
         ' A unique temp folder holds the per-page files and the merged PDF until it is copied to
         ' the target.
-        Dim strWork As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & Guid.NewGuid.ToString
+        Dim strWork As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, Guid.NewGuid.ToString)
         If Not Directory.Exists(strWork) Then
             Directory.CreateDirectory(strWork)
         End If
@@ -654,7 +654,7 @@ Partial Public Class Form1
                         ' Four-digit zero padding, such as 0000.jpg and 0001.jpg, keeps the names
                         ' in page order when sorted. Past 9999 pages the numbers get wider and
                         ' that order breaks.
-                        Dim pagepath As String = strWork & "\" & String.Format("{0:0000}", i) & ".jpg"
+                        Dim pagepath As String = IO.Path.Combine(strWork, String.Format("{0:0000}", i) & ".jpg")
                         pages.Add(pagepath)
 
                         Dim ImageCodecInfo_Encoder As ImageCodecInfo = GetEncoder(System.Drawing.Imaging.ImageFormat.Jpeg)
@@ -667,7 +667,7 @@ Partial Public Class Form1
                         bmp.Save(pagepath, ImageCodecInfo_Encoder, myEncoderParameters)
                     Else
                         Dim data() As Byte = clsLibTiffNet.GetTiffImageBytes(bmp, False)
-                        Dim pagepath As String = strWork & "\" & String.Format("{0:0000}", i) & ".tif"
+                        Dim pagepath As String = IO.Path.Combine(strWork, String.Format("{0:0000}", i) & ".tif")
                         pages.Add(pagepath)
                         File.WriteAllBytes(pagepath, data)
                     End If
@@ -707,11 +707,11 @@ Partial Public Class Form1
             ' Success needs both exit code 0 and ErrorCode 0. In any other case no message is
             ' shown and the temp folders stay.
             If lExitcode = 0 AndAlso pdft.ErrorCode = 0 Then
-                If File.Exists(strWork & "\target.pdf") Then
+                If File.Exists(IO.Path.Combine(strWork, "target.pdf")) Then
                     Try
                         ' Overwrites the chosen file. The user already confirmed this through
                         ' OverwritePrompt.
-                        File.Copy(strWork & "\target.pdf", sfd.FileName, True)
+                        File.Copy(IO.Path.Combine(strWork, "target.pdf"), sfd.FileName, True)
                     Catch ex As Exception
 
                     End Try
@@ -739,13 +739,13 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Creates the configuration folder when needed. When APPDATA is not an existing folder, the
-    ''' result is just "\configuration.xml", which resolves at the root of the current drive.
+    ''' result is configuration.xml directly under APPDATA.
     ''' </summary>
     Private Function GetConfigPath() As String
         Dim strConfigPath As String = ""
         strConfigPath = Environment.GetEnvironmentVariable("APPDATA")
         If Directory.Exists(strConfigPath) Then
-            strConfigPath &= "\Sceye-Kaufbuch"
+            strConfigPath = IO.Path.Combine(strConfigPath, "Sceye-Kaufbuch")
             If Not Directory.Exists(strConfigPath) Then
                 Try
                     Directory.CreateDirectory(strConfigPath)
@@ -755,7 +755,7 @@ Partial Public Class Form1
                 End Try
             End If
         End If
-        strConfigPath &= "\configuration.xml"
+        strConfigPath = IO.Path.Combine(strConfigPath, "configuration.xml")
 
         Return strConfigPath
     End Function
@@ -810,7 +810,7 @@ Partial Public Class Form1
         m_BookData.SplitDoublePage(selectedIndex)
         ' The split is saved at once so bookdata.xml matches the list. The refresh then keeps the
         ' split page selected.
-        m_BookData.Save(m_strBookDataPath & "\bookdata.xml")
+        m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
         Me.RefreshListview(selectedIndex)
         Me.Cursor = Cursors.Default
     End Sub

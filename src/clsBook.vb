@@ -91,7 +91,7 @@ Public Class clsBook
     ''' Drops double pages whose left and right IDs are both empty, then reads missing pixel sizes
     ''' from the image files on disk.
     ''' </summary>
-    Private Sub Cleanup()
+    Public Sub Cleanup()
         Dim NewPagesList() As DoublePage
 
         For Each Page As DoublePage In Me.PagesList
@@ -108,7 +108,8 @@ Public Class clsBook
             End If
         Next
 
-        Me.PagesList = NewPagesList
+        ' A book with no page left keeps an empty list, so that it is saved and loaded as such.
+        Me.PagesList = If(NewPagesList, New DoublePage() {})
 
         For Each Page As DoublePage In Me.PagesList
             If Page.LeftPageID.Length > 0 Then
