@@ -178,7 +178,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Changes the book at the selected page, drops pages left with no half, saves the book and
-    ''' refreshes the list with the page at the selected index plus iSelectionShift selected.
+    ''' refreshes the list with the page at the selected index plus iSelectionShift selected (the
+    ''' last page when that is gone).
     ''' </summary>
     Private Sub ChangeBookAtSelectedPage(ByVal aChange As Action(Of Integer), Optional ByVal iSelectionShift As Integer = 0)
         If ListView1.SelectedIndices.Count = 0 Then Return
@@ -187,7 +188,7 @@ Partial Public Class Form1
         aChange(selectedIndex)
         m_BookData.Cleanup()
         m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
-        Me.RefreshListview(selectedIndex + iSelectionShift)
+        Me.RefreshListview(Math.Min(selectedIndex + iSelectionShift, m_BookData.GetPageCount() - 1))
         If m_CurrentPanelVisible = PanelView.View And ListView1.SelectedIndices.Count > 0 Then
             m_iEditSelectedIndex = ListView1.SelectedIndices(0)
             RefreshView(True)
