@@ -8,17 +8,6 @@ Imports System.Xml.Serialization
 ''' </summary>
 Module PdfTool
 
-    <XmlRoot("clsPdfTask")>
-    Public Class PdfJob
-        Public Task As String
-        Public TargetFolder As String
-        Public TargetFilename As String
-        Public ErrorCode As String
-        Public Files As New List(Of String)
-        Public Options As New List(Of String)
-        Public Results As New List(Of String)
-    End Class
-
     Function Main(ByVal args As String()) As Integer
         Dim strJobFile As String = Path.Combine(args(0), "job.xml")
         Dim serializer As New XmlSerializer(GetType(PdfJob))
@@ -81,3 +70,17 @@ Module PdfTool
     End Function
 
 End Module
+
+''' <summary>
+''' The job as clsPdfTask writes it.
+''' </summary>
+<XmlRoot("clsPdfTask")>
+Public Class PdfJob
+    Public Task As String
+    Public TargetFolder As String
+    Public TargetFilename As String
+    Public ErrorCode As String
+    Public Files As New List(Of String)
+    Public Options As New List(Of String)
+    Public Results As New List(Of String)
+End Class
