@@ -36,7 +36,8 @@ Public Class CamControl
 
     ''' <summary>
     ''' Writes the bitmap's pixels into the shared memory block and raises
-    ''' NotifyImageReadyOnMemory2 with 8 bits for an 8bpp indexed bitmap, otherwise 24 bits.
+    ''' NotifyImageReadyOnMemory2 with 8 bits (the grey level of each palette entry) for an 8bpp
+    ''' indexed bitmap, otherwise 24 bits.
     ''' </summary>
     Public Sub DeliverFrame(ByVal aBitmap As Bitmap)
         Dim bGrey As Boolean = (aBitmap.PixelFormat = Imaging.PixelFormat.Format8bppIndexed)
@@ -48,6 +49,13 @@ Public Class CamControl
             Runtime.InteropServices.Marshal.Copy(IntPtr.Add(aData.Scan0, y * aData.Stride), abData, y * iRowBytes, iRowBytes)
         Next
         aBitmap.UnlockBits(aData)
+        If bGrey Then
+            ' the grey level of each palette index
+            Dim aEntries As Color() = aBitmap.Palette.Entries
+            For i As Integer = 0 To abData.Length - 1
+                abData(i) = aEntries(abData(i)).R
+            Next
+        End If
 
         Using mmf As MemoryMappedFile = MemoryMappedFile.CreateOrOpen(SharedMemName, abData.Length)
             Using view As MemoryMappedViewAccessor = mmf.CreateViewAccessor(0, abData.Length)
