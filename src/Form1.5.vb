@@ -1,5 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
+    Implements IMessageFilter
 
 #Region "Edit panel"
 
@@ -237,6 +238,33 @@ Partial Public Class Form1
     Private Sub ScanEinfügen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScanEinfügen.Click
         Button1_Click(sender, e)
     End Sub
+
+#End Region
+
+#Region "Ctrl+arrow keys on the page list"
+
+    Private Sub AddKeyFilter(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Application.AddMessageFilter(Me)
+    End Sub
+
+    Private Sub RemoveKeyFilter(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        Application.RemoveMessageFilter(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Mono's ListView moves its selection on Ctrl+arrow keys before the form's KeyPreview sees
+    ''' them, so these keys are handed to Form1_KeyDown here while the page list has the focus.
+    ''' Mono's ListView does not redraw when an ImageList image is replaced, so it is redrawn here.
+    ''' </summary>
+    Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        Const WM_KEYDOWN As Integer = &H100
+        If m.Msg <> WM_KEYDOWN Or Control.ModifierKeys <> Keys.Control Or Not ListView1.ContainsFocus Then Return False
+        Dim aKey As Keys = CType(m.WParam.ToInt32(), Keys)
+        If aKey <> Keys.Up And aKey <> Keys.Down And aKey <> Keys.Left And aKey <> Keys.Right Then Return False
+        Form1_KeyDown(Me, New KeyEventArgs(aKey Or Keys.Control))
+        ListView1.Invalidate()
+        Return True
+    End Function
 
 #End Region
 
