@@ -99,7 +99,6 @@ Public Class DoublePage
         m_iEditHorizonalOffset_Right = 0
         m_iEditRotation_Right = 0
         m_iEditVerticalOffset_Right = 0
-        m_iEditScale_Left = 0
         m_iEditScale_Right = 0
     End Sub
 

@@ -128,10 +128,13 @@ Partial Public Class Form1
             If bmpFormat = System.Drawing.Imaging.PixelFormat.Format24bppRgb Then
                 ' Colour data is read as three bytes per pixel. For example, 2000 x 3000 pixels
                 ' gives 18,000,000 bytes. The greyscale path reads one byte per pixel.
-                If GetColorBitmapFromSharedMem(g_SharedMemName, width * height * 3, activeBitmap) = True Then
+                If GetColorBitmapFromSharedMem(g_SharedMemName, width * height * 3, activeBitmap) = False Then
+                    Return
                 End If
             Else
-                GetGreyscaleBitmapFromSharedMem(g_SharedMemName, width * height, activeBitmap)
+                If GetGreyscaleBitmapFromSharedMem(g_SharedMemName, width * height, activeBitmap) = False Then
+                    Return
+                End If
             End If
 
             ' The capture is redrawn onto a 24bpp bitmap, so every page handed to the book is

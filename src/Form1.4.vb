@@ -267,8 +267,9 @@ Partial Public Class Form1
                 ' The text box holds the 1-based current page, so newValue is the next page's
                 ' 1-based number. Its 0-based index is newValue - 1.
                 newValue += 1
-                ' Past the last page nothing changes and only focus returns to the list.
-                If (newValue > Me.ListView1.Items.Count) Then
+                ' Past the last page, or before the first, nothing changes and only focus returns
+                ' to the list.
+                If (newValue > Me.ListView1.Items.Count Or newValue < 1) Then
                     Me.ListView1.Select()
                     Return
                 End If
@@ -310,9 +311,9 @@ Partial Public Class Form1
             If Integer.TryParse(Me.TextBox1.Text, newValue) Then
 
                 ' newValue is now the previous page's 1-based number. On page 1 it becomes 0 and
-                ' nothing moves.
+                ' nothing moves, as it does past the last page.
                 newValue -= 1
-                If newValue = 0 Then
+                If newValue = 0 Or newValue > Me.ListView1.Items.Count Then
                     Me.ListView1.Select()
                     Return
                 End If
@@ -707,13 +708,15 @@ Partial Public Class Form1
             ' Success needs both exit code 0 and ErrorCode 0. In any other case no message is
             ' shown and the temp folders stay.
             If lExitcode = 0 AndAlso pdft.ErrorCode = 0 Then
+                Dim bCopied As Boolean = False
                 If File.Exists(IO.Path.Combine(strWork, "target.pdf")) Then
                     Try
                         ' Overwrites the chosen file. The user already confirmed this through
                         ' OverwritePrompt.
                         File.Copy(IO.Path.Combine(strWork, "target.pdf"), sfd.FileName, True)
+                        bCopied = True
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.Critical, "Fehler")
                     End Try
 
                 End If
@@ -725,8 +728,8 @@ Partial Public Class Form1
 
                 End Try
 
-                ' Success is reported only if a file exists at the chosen path.
-                If File.Exists(sfd.FileName) Then
+                ' Success is reported only if the new PDF was copied to the chosen path.
+                If bCopied Then
                     MsgBox("Export erfolgreich.", MsgBoxStyle.Information, "Export")
                 End If
             End If
@@ -799,6 +802,7 @@ Partial Public Class Form1
             Me.m_Configuration.Compression = Math.Min(98, Math.Max(1, cfig.TrackBar1.Value))
             WriteConfiguration()
         End If
+        cfig.Dispose()
     End Sub
 
     ''' <summary>

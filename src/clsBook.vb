@@ -75,6 +75,7 @@ Public Class clsBook
                 ' Cleanup resolves image paths with m_strBookDataPath, so SetBookDataPath has to
                 ' be called before Load.
                 Cleanup()
+                bReturnValue = True
                 Deserializer = Nothing
                 Container = Nothing
             End Using

@@ -56,6 +56,7 @@ Public Class ImportExportTests
         Dim strMessage As String = ""
         AnswerNextDialog(Sub(d)
                              d.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = strTarget
+                             CType(d.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(d), SaveFileDialog).OverwritePrompt = False
                              AnswerNextDialog(Sub(m)
                                                   strMessage = m.Text
                                                   m.DialogResult = DialogResult.OK
@@ -88,6 +89,9 @@ Public Class ImportExportTests
         Assert.Equal("Export", Export(f, strLow))
         Assert.Matches("Pages: +2\n", Run("pdfinfo", strLow))
         Assert.Matches("gray +1 +1 +ccitt", Run("pdfimages", "-list " & strLow))
+        Using New FileStream(strLow, FileMode.Open, FileAccess.Read, FileShare.None)
+            Assert.Equal("Fehler", Export(f, strLow))
+        End Using
 
         SetQuality(f, 100)
         f.Close()

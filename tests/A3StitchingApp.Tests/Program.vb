@@ -75,7 +75,7 @@ Public Module Program
     Public Function LoadBook(ByVal strAppData As String) As clsBook
         Dim aBook As New clsBook
         aBook.SetBookDataPath(BookPath(strAppData))
-        aBook.Load(Path.Combine(BookPath(strAppData), "bookdata.xml"))
+        Assert.True(aBook.Load(Path.Combine(BookPath(strAppData), "bookdata.xml")))
         Return aBook
     End Function
 

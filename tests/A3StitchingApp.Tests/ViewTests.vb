@@ -19,6 +19,12 @@ Public Class ViewTests
         Assert.Equal(New Size(400, 600), f.ImageBox1.Image.Size)
         f.Button4.PerformClick()
         Assert.Equal(0, f.ListView1.SelectedIndices(0))
+        For Each aCase As Tuple(Of String, Button) In {Tuple.Create("9", f.Button4), Tuple.Create("-3", f.Button5)}
+            f.TextBox1.Text = aCase.Item1
+            aCase.Item2.PerformClick()
+            Assert.Equal(0, f.ListView1.SelectedIndices(0))
+        Next
+        f.TextBox1.Text = "1"
 
         f.Button_Scan.PerformClick()
         f.Button5.PerformClick()
