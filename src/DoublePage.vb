@@ -19,8 +19,8 @@ Public Class DoublePage
     Private m_iLeftBlackAndWhite As Integer
     Private m_iRightBlackAndWhite As Integer
 
-    Private m_iEditHorizonalOffset_Left As Integer
-    Private m_iEditHorizonalOffset_Right As Integer
+    Private m_iEditHorizontalOffset_Left As Integer
+    Private m_iEditHorizontalOffset_Right As Integer
     Private m_iEditVerticalOffset_Left As Integer
     Private m_iEditVerticalOffset_Right As Integer
     Private m_iEditRotation_Left As Integer
@@ -66,7 +66,7 @@ Public Class DoublePage
         m_iFullHeight_Left = 0
         m_iLeftBlackAndWhite = 0
 
-        m_iEditHorizonalOffset_Left = 0
+        m_iEditHorizontalOffset_Left = 0
         m_iEditRotation_Left = 0
         m_iEditVerticalOffset_Left = 0
         m_iEditScale_Left = 0
@@ -80,7 +80,7 @@ Public Class DoublePage
         m_iRightPageRotationAngle = 0
         m_iRightBlackAndWhite = 0
 
-        m_iEditHorizonalOffset_Right = 0
+        m_iEditHorizontalOffset_Right = 0
         m_iEditRotation_Right = 0
         m_iEditVerticalOffset_Right = 0
         m_iEditScale_Right = 0
@@ -96,7 +96,7 @@ Public Class DoublePage
         m_iRightPageRotationAngle = 0
         m_iRightPageVerticalOffset = 0
 
-        m_iEditHorizonalOffset_Right = 0
+        m_iEditHorizontalOffset_Right = 0
         m_iEditRotation_Right = 0
         m_iEditVerticalOffset_Right = 0
         m_iEditScale_Right = 0
@@ -127,7 +127,7 @@ Public Class DoublePage
         m_bDoublePageMode = bDoublePage
 
         'Reset the editing parameters
-        m_iEditHorizonalOffset_Left = 0
+        m_iEditHorizontalOffset_Left = 0
         m_iEditVerticalOffset_Left = 0
         m_iEditRotation_Left = 0
         m_iEditScale_Left = 0
@@ -157,7 +157,7 @@ Public Class DoublePage
         'm_bDoublePageMode is set in SetLeft.
 
         'Reset the editing parameters
-        m_iEditHorizonalOffset_Right = 0
+        m_iEditHorizontalOffset_Right = 0
         m_iEditRotation_Right = 0
         m_iEditVerticalOffset_Right = 0
         m_iEditScale_Right = 0
@@ -175,7 +175,7 @@ Public Class DoublePage
         aOtherDoublePage.m_iLeftBlackAndWhite = m_iRightBlackAndWhite
 
         'Reset the editing parameters
-        aOtherDoublePage.m_iEditHorizonalOffset_Left = 0
+        aOtherDoublePage.m_iEditHorizontalOffset_Left = 0
         aOtherDoublePage.m_iEditRotation_Left = 0
         aOtherDoublePage.m_iEditVerticalOffset_Left = 0
     End Sub
@@ -192,7 +192,7 @@ Public Class DoublePage
         aOtherDoublePage.m_iRightBlackAndWhite = m_iLeftBlackAndWhite
 
         'Reset the editing parameters
-        aOtherDoublePage.m_iEditHorizonalOffset_Right = 0
+        aOtherDoublePage.m_iEditHorizontalOffset_Right = 0
         aOtherDoublePage.m_iEditRotation_Right = 0
         aOtherDoublePage.m_iEditVerticalOffset_Right = 0
     End Sub
@@ -205,7 +205,7 @@ Public Class DoublePage
         aOtherDoublePage.m_iLeftBlackAndWhite = m_iLeftBlackAndWhite
 
         'Copy the editing parameters
-        aOtherDoublePage.m_iEditHorizonalOffset_Left = m_iEditHorizonalOffset_Left
+        aOtherDoublePage.m_iEditHorizontalOffset_Left = m_iEditHorizontalOffset_Left
         aOtherDoublePage.m_iEditRotation_Left = m_iEditRotation_Left
         aOtherDoublePage.m_iEditVerticalOffset_Left = m_iEditVerticalOffset_Left
         aOtherDoublePage.m_iEditScale_Left = m_iEditScale_Left
@@ -221,7 +221,7 @@ Public Class DoublePage
         aOtherDoublePage.m_iRightPageVerticalOffset = m_iRightPageVerticalOffset
 
         'Copy the editing parameters
-        aOtherDoublePage.m_iEditHorizonalOffset_Right = m_iEditHorizonalOffset_Right
+        aOtherDoublePage.m_iEditHorizontalOffset_Right = m_iEditHorizontalOffset_Right
         aOtherDoublePage.m_iEditRotation_Right = m_iEditRotation_Right
         aOtherDoublePage.m_iEditVerticalOffset_Right = m_iEditVerticalOffset_Right
         aOtherDoublePage.m_iEditScale_Right = m_iEditScale_Right
@@ -412,19 +412,19 @@ Public Class DoublePage
 
     Public Property EditHorizontalOffset_Left() As Integer
         Get
-            Return m_iEditHorizonalOffset_Left
+            Return m_iEditHorizontalOffset_Left
         End Get
         Set(ByVal value As Integer)
-            m_iEditHorizonalOffset_Left = value
+            m_iEditHorizontalOffset_Left = value
         End Set
     End Property
 
     Public Property EditHorizontalOffset_Right() As Integer
         Get
-            Return m_iEditHorizonalOffset_Right
+            Return m_iEditHorizontalOffset_Right
         End Get
         Set(ByVal value As Integer)
-            m_iEditHorizonalOffset_Right = value
+            m_iEditHorizontalOffset_Right = value
         End Set
     End Property
 

@@ -393,13 +393,13 @@ Partial Public Class Form1
         ' Redrawing into a white-cleared 24bpp canvas turns transparent areas white and passes on
         ' a 24bpp RGB bitmap, whatever the file's pixel format. The Using blocks release the
         ' loaded file once the copy has been added.
-        Using aOrginalBitmap As New Bitmap(strFilename)
-            Using aShowBitmap As New Bitmap(aOrginalBitmap.Width, aOrginalBitmap.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
+        Using aOriginalBitmap As New Bitmap(strFilename)
+            Using aShowBitmap As New Bitmap(aOriginalBitmap.Width, aOriginalBitmap.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
                 Using aShowBitmapGraphic As Graphics = Graphics.FromImage(aShowBitmap)
                     aShowBitmapGraphic.Clear(Color.White)
                     ' Source and destination rectangles are the same size in pixels, so the copy
                     ' is one to one, with no scaling from the file's resolution.
-                    aShowBitmapGraphic.DrawImage(aOrginalBitmap, New Rectangle(0, 0, aOrginalBitmap.Width, aOrginalBitmap.Height), New Rectangle(0, 0, aOrginalBitmap.Width, aOrginalBitmap.Height), GraphicsUnit.Pixel)
+                    aShowBitmapGraphic.DrawImage(aOriginalBitmap, New Rectangle(0, 0, aOriginalBitmap.Width, aOriginalBitmap.Height), New Rectangle(0, 0, aOriginalBitmap.Width, aOriginalBitmap.Height), GraphicsUnit.Pixel)
                 End Using
                 AddBitmapToBook(aShowBitmap, -1)
             End Using
@@ -421,7 +421,7 @@ Partial Public Class Form1
         ' rounded when stored. A 3000 x 4000 scan gives 320 / 4000 * 3000 = 240 pixels wide.
         Dim iThumbnailWidth As Int32 = iThumbnailHeight / aBitmap.Height * aBitmap.Width
 
-        Dim bIsBlack As Boolean = True
+        Dim bIsBlackAndWhite As Boolean = True
         Using aThumbnailBitmap As New Bitmap(iThumbnailWidth, iThumbnailHeight, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
 
             Using aThumbnailBitmapGraphic As Graphics = Graphics.FromImage(aThumbnailBitmap)
@@ -457,9 +457,9 @@ Partial Public Class Form1
             ' (0) or pure white (255). With 86,450 samples that means at least 85,586 of them.
             ' With no samples the test is 0 > 0, so the flag ends False.
             If (signalsByIntensity(0) + signalsByIntensity(255)) > totalNumberOfSignals * 0.99 Then
-                bIsBlack = True
+                bIsBlackAndWhite = True
             Else
-                bIsBlack = False
+                bIsBlackAndWhite = False
             End If
 
         End Using
@@ -494,7 +494,7 @@ Partial Public Class Form1
         aBitmap.Save(IO.Path.Combine(m_strBookDataPath, strPageIDent & ".jpg"), myImageCodecInfo, myEncoderParameters)
 
         strPageIdentifier = strPageIDent
-        bImageIsBlackAndWhite = bIsBlack
+        bImageIsBlackAndWhite = bIsBlackAndWhite
         bReturnval = True
         Return bReturnval
 
@@ -522,17 +522,17 @@ Partial Public Class Form1
 
 
     Private Sub AddBitmapToBook_InsertScanAtPosition_RightSideMode(ByVal iPosition As Int32, strPageIdentifier As String, iWidth As Int32, iHeight As Int32, bIsBlackWhite As Boolean)
-        m_BookData.InserScanAtPosition(2, iPosition, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
+        m_BookData.InsertScanAtPosition(2, iPosition, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
         m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
     End Sub
 
     Private Sub AddBitmapToBook_InsertScanAtPosition_LeftSideMode(ByVal iPosition As Int32, strPageIdentifier As String, iWidth As Int32, iHeight As Int32, bIsBlackWhite As Boolean)
-        m_BookData.InserScanAtPosition(1, iPosition, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
+        m_BookData.InsertScanAtPosition(1, iPosition, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
         m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
     End Sub
 
     Private Sub AddBitmapToBook_InsertScanAtPosition(ByVal iPosition As Int32, strPageIdentifier As String, iWidth As Int32, iHeight As Int32, bIsBlackWhite As Boolean)
-        m_BookData.InserScanAtPosition(0, iPosition, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
+        m_BookData.InsertScanAtPosition(0, iPosition, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
         m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
     End Sub
 

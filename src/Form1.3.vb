@@ -408,11 +408,11 @@ Partial Public Class Form1
                                       Math.Max(aPage.FullHeightLeft, aPage.FullHeightRight), _
                                       System.Drawing.Imaging.PixelFormat.Format24bppRgb)
 
-            ' bmpTessera is a scratch canvas of the same size. Each side is drawn transformed onto
+            ' bmpTemp is a scratch canvas of the same size. Each side is drawn transformed onto
             ' it, and only that side's own rectangle is copied to the result. Anything a rotation
             ' or offset pushes outside that rectangle is dropped, so one page never paints over
             ' the other.
-            Using bmpTessera As Bitmap = CType(bmpLargeBoth.Clone(), Bitmap)
+            Using bmpTemp As Bitmap = CType(bmpLargeBoth.Clone(), Bitmap)
                 Using bmpLeft As New Bitmap(aPage.GetImagePath(0, m_strBookDataPath))
                     Using bmpRight As New Bitmap(aPage.GetImagePath(1, m_strBookDataPath))
                         Dim iFixedVerticalOffset As Integer = aPage.RightPageVerticalOffset
@@ -423,7 +423,7 @@ Partial Public Class Form1
                                                        CInt((bmpLargeBoth.Height - bmpRight.Height) / 2 + iFixedVerticalOffset), _
                                                        bmpRight.Width, bmpRight.Height)
                         ' Draw on temp bmp
-                        Using g2 As Graphics = Graphics.FromImage(bmpTessera)
+                        Using g2 As Graphics = Graphics.FromImage(bmpTemp)
                             g2.Clear(Color.White)
 
                             ' left
@@ -442,14 +442,14 @@ Partial Public Class Form1
 
                             ' Draw on large bmp
                             Using g As Graphics = Graphics.FromImage(bmpLargeBoth)
-                                g.DrawImage(bmpTessera, rectLeft, rectLeft, GraphicsUnit.Pixel)
+                                g.DrawImage(bmpTemp, rectLeft, rectLeft, GraphicsUnit.Pixel)
                             End Using
 
                             ' right
                             g2.Clear(Color.White)
                             Dim mRotateRight As New Drawing2D.Matrix()
                             ' The right page pivots on the centre of the canvas's right half.
-                            mRotateRight.RotateAt(CSng(aPage.EditRotation_Right / 10), New Point(CInt(bmpTessera.Width * 3 / 4), CInt(bmpTessera.Height / 2)))
+                            mRotateRight.RotateAt(CSng(aPage.EditRotation_Right / 10), New Point(CInt(bmpTemp.Width * 3 / 4), CInt(bmpTemp.Height / 2)))
                             mRotateRight.Translate(CSng(aPage.EditHorizontalOffset_Right), CSng(aPage.EditVerticalOffset_Right))
                             Dim dFaktorRight As Double = (CDbl(aPage.EditScale_Right + 100) / 100)
                             mRotateRight.Scale(CSng(dFaktorRight), CSng(dFaktorRight))
@@ -457,7 +457,7 @@ Partial Public Class Form1
                             g2.DrawImage(bmpRight, rectRight, bmpRight.GetBounds(GraphicsUnit.Pixel), GraphicsUnit.Pixel)
                             ' Draw on large bmp
                             Using g As Graphics = Graphics.FromImage(bmpLargeBoth)
-                                g.DrawImage(bmpTessera, rectRight, rectRight, GraphicsUnit.Pixel)
+                                g.DrawImage(bmpTemp, rectRight, rectRight, GraphicsUnit.Pixel)
                             End Using
                         End Using
                     End Using

@@ -200,7 +200,7 @@ Public Class clsBook
         End If
     End Sub
 
-    Public Sub InserScanAtPosition(ByVal iInsertMode As Integer, ByVal iPosition As Integer, _
+    Public Sub InsertScanAtPosition(ByVal iInsertMode As Integer, ByVal iPosition As Integer, _
                                     ByVal strPageIdentifier As String, ByVal iWidth As Integer, _
                                     ByVal iHeight As Integer, ByVal bIsBlackWhite As Boolean)
 
