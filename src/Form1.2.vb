@@ -102,8 +102,7 @@ Partial Public Class Form1
                 ' that same index as text.
                 Dim currentPageInfo As DoublePage = m_BookData.PagesList(ListView1.SelectedIndices(0))
                 If currentPageInfo.SingleFirstPage = False Then
-                    Dim iCurrentVal As Integer = currentPageInfo.RightPageVerticalOffset
-                    currentPageInfo.RightPageVerticalOffset = iCurrentVal + 20
+                    currentPageInfo.RightPageVerticalOffset += 20
                     ' The change is saved to bookdata.xml on every keypress, before the thumbnail
                     ' is rebuilt. A failure loading the thumbnail files therefore still leaves the
                     ' new value on disk.
@@ -124,8 +123,7 @@ Partial Public Class Form1
             Else
                 Dim currentPageInfo As DoublePage = m_BookData.PagesList(ListView1.SelectedIndices(0))
                 If currentPageInfo.SingleFirstPage = False Then
-                    Dim iCurrentVal As Integer = currentPageInfo.RightPageVerticalOffset
-                    currentPageInfo.RightPageVerticalOffset = iCurrentVal - 20
+                    currentPageInfo.RightPageVerticalOffset -= 20
                     m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
                     Using aLeftBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 0)), aRightBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 1))
                         ImageList1.Images.RemoveByKey(CStr(ListView1.SelectedIndices(0)))
@@ -141,8 +139,7 @@ Partial Public Class Form1
             Else
                 Dim currentPageInfo As DoublePage = m_BookData.PagesList(ListView1.SelectedIndices(0))
                 If currentPageInfo.SingleFirstPage = False Then
-                    Dim iCurrentVal As Integer = currentPageInfo.RightPageRotationAngle
-                    currentPageInfo.RightPageRotationAngle = iCurrentVal - 1
+                    currentPageInfo.RightPageRotationAngle -= 1
                     m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
 
                     Using aLeftBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 0)), aRightBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 1))
@@ -159,8 +156,7 @@ Partial Public Class Form1
             Else
                 Dim currentPageInfo As DoublePage = m_BookData.PagesList(ListView1.SelectedIndices(0))
                 If currentPageInfo.SingleFirstPage = False Then
-                    Dim iCurrentVal As Integer = currentPageInfo.RightPageRotationAngle
-                    currentPageInfo.RightPageRotationAngle = iCurrentVal + 1
+                    currentPageInfo.RightPageRotationAngle += 1
                     m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
 
                     Using aLeftBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 0)), aRightBitmapFile As New Bitmap(GetThumbPath(currentPageInfo, 1))
@@ -412,8 +408,6 @@ Partial Public Class Form1
     ''' save ends it with an exception instead.
     ''' </summary>
     Private Function SaveScanAndThumbnail(ByRef aBitmap As Bitmap, ByRef strPageIdentifier As String, ByRef bImageIsBlackAndWhite As Boolean) As Boolean
-        Dim bReturnval As Boolean = False
-
         Dim strPageIDent As String = System.Guid.NewGuid().ToString()
 
         Dim iThumbnailHeight As Int32 = 320
@@ -495,8 +489,7 @@ Partial Public Class Form1
 
         strPageIdentifier = strPageIDent
         bImageIsBlackAndWhite = bIsBlackAndWhite
-        bReturnval = True
-        Return bReturnval
+        Return True
 
     End Function
 

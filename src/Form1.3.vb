@@ -37,8 +37,7 @@ Partial Public Class Form1
                                                          ByVal iWidth As Integer, ByVal iHeight As Integer, _
                                                          ByVal bIsBlackWhite As Boolean)
 
-        Dim left As Integer = 1
-        m_BookData.AppendScan(left, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
+        m_BookData.AppendScan(1, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
         ' bookdata.xml is rewritten after every single append, so the file on disk follows each
         ' scan.
         m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
@@ -49,8 +48,7 @@ Partial Public Class Form1
                                                          ByVal iWidth As Integer, ByVal iHeight As Integer, _
                                                          ByVal bIsBlackWhite As Boolean)
 
-        Dim left As Integer = 0
-        m_BookData.AppendScan(left, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
+        m_BookData.AppendScan(0, strPageIdentifier, iWidth, iHeight, bIsBlackWhite)
         m_BookData.Save(IO.Path.Combine(m_strBookDataPath, "bookdata.xml"))
 
     End Sub
@@ -176,10 +174,9 @@ Partial Public Class Form1
     ''' </summary>
     Private Function GetTimestamp() As String
         Dim dtCurr As DateTime = DateTime.Now
-        Dim strTimestamp As String = String.Format("{0:0000}{1:00}{2:00}_{3:00}{4:00}{5:00}", _
+        Return String.Format("{0:0000}{1:00}{2:00}_{3:00}{4:00}{5:00}", _
                                       dtCurr.Year, dtCurr.Month, dtCurr.Day, dtCurr.Hour, _
                                       dtCurr.Minute, dtCurr.Second)
-        Return strTimestamp
     End Function
 
     ''' <summary>
@@ -230,7 +227,7 @@ Partial Public Class Form1
                         ' right
                         Dim mRotate As New Drawing2D.Matrix()
                         ' The rotation pivot is the centre of the right half of the thumbnail.
-                        mRotate.RotateAt(CSng(iRotationAngleRight), New Point(CInt(bmpNew.Width * 3 / 4), CInt(bmpNew.Height / 2)))
+                        mRotate.RotateAt(iRotationAngleRight, New Point(CInt(bmpNew.Width * 3 / 4), CInt(bmpNew.Height / 2)))
                         ' The left page is drawn before the transform is set, so only the right
                         ' page is rotated. Reordering these calls would rotate both.
                         g.Transform = mRotate
@@ -274,7 +271,7 @@ Partial Public Class Form1
                 Using bmpRightScaled As Bitmap = ScaleImage(aBitmapRight, 120, 180)
                     Dim rectRight As New Rectangle(CInt(bmpNew.Width / 2), CInt((bmpNew.Height - bmpRightScaled.Height) / 2), bmpRightScaled.Width, bmpRightScaled.Height)
                     Dim mRotate As New Drawing2D.Matrix()
-                    mRotate.RotateAt(CSng(iRotationAngleRight), New Point(CInt(bmpNew.Width * 3 / 4), CInt(bmpNew.Height / 2)))
+                    mRotate.RotateAt(iRotationAngleRight, New Point(CInt(bmpNew.Width * 3 / 4), CInt(bmpNew.Height / 2)))
                     g.Transform = mRotate
                     g.DrawImage(bmpRightScaled, rectRight, bmpRightScaled.GetBounds(GraphicsUnit.Pixel), GraphicsUnit.Pixel)
                 End Using
@@ -335,18 +332,18 @@ Partial Public Class Form1
 
                     ElseIf aPage.RightPagePresent() = True Then
                         Using bmpRight As New Bitmap(GetThumbPath(aPage, 1))
-                            ImageList1.Images.Add(CStr(i), CreateImageForImageList(Nothing, bmpRight, True, aPage.FullHeightRight, aPage.RightPageVerticalOffset, CInt(aPage.RightPageRotationAngle), aPage.DoublePageMode))
+                            ImageList1.Images.Add(CStr(i), CreateImageForImageList(Nothing, bmpRight, True, aPage.FullHeightRight, aPage.RightPageVerticalOffset, aPage.RightPageRotationAngle, aPage.DoublePageMode))
                         End Using
                     End If
                 Else
                     If aPage.RightPagePresent() = False Then
                         Using bmpLeft As New Bitmap(GetThumbPath(aPage, 0))
-                            ImageList1.Images.Add(CStr(i), CreateImageForImageList(bmpLeft, Nothing, False, aPage.FullHeightRight, aPage.RightPageVerticalOffset, CInt(aPage.RightPageRotationAngle), aPage.DoublePageMode))
+                            ImageList1.Images.Add(CStr(i), CreateImageForImageList(bmpLeft, Nothing, False, aPage.FullHeightRight, aPage.RightPageVerticalOffset, aPage.RightPageRotationAngle, aPage.DoublePageMode))
                         End Using
                     Else
                         Using bmpLeft As New Bitmap(GetThumbPath(aPage, 0))
                             Using bmpRight As New Bitmap(GetThumbPath(aPage, 1))
-                                ImageList1.Images.Add(CStr(i), CreateImageForImageList(bmpLeft, bmpRight, False, aPage.FullHeightRight, aPage.RightPageVerticalOffset, CInt(aPage.RightPageRotationAngle), aPage.DoublePageMode))
+                                ImageList1.Images.Add(CStr(i), CreateImageForImageList(bmpLeft, bmpRight, False, aPage.FullHeightRight, aPage.RightPageVerticalOffset, aPage.RightPageRotationAngle, aPage.DoublePageMode))
                             End Using
                         End Using
                     End If
@@ -430,12 +427,12 @@ Partial Public Class Form1
                             Dim mRotateLeft As New Drawing2D.Matrix()
                             ' Rotation is stored in tenths of a degree, so 15 means 1.5 degrees.
                             mRotateLeft.RotateAt(CSng(aPage.EditRotation_Left / 10), New Point(CInt(bmpLeft.Width / 2), CInt(bmpLeft.Height / 2)))
-                            mRotateLeft.Translate(CSng(aPage.EditHorizontalOffset_Left), CSng(aPage.EditVerticalOffset_Left))
+                            mRotateLeft.Translate(aPage.EditHorizontalOffset_Left, aPage.EditVerticalOffset_Left)
                             ' Scale is stored as a percentage change: 10 gives 1.1, -20 gives 0.8
                             ' and 0 leaves the size as is. With the matrix's default prepend
                             ' order, points are scaled about the canvas origin first, then shifted
                             ' by the offsets, then rotated about the pivot.
-                            Dim dFaktorLeft As Double = (CDbl(aPage.EditScale_Left + 100) / 100)
+                            Dim dFaktorLeft As Double = (aPage.EditScale_Left + 100) / 100
                             mRotateLeft.Scale(CSng(dFaktorLeft), CSng(dFaktorLeft))
                             g2.Transform = mRotateLeft
                             g2.DrawImage(bmpLeft, rectLeft, bmpLeft.GetBounds(GraphicsUnit.Pixel), GraphicsUnit.Pixel)
@@ -450,8 +447,8 @@ Partial Public Class Form1
                             Dim mRotateRight As New Drawing2D.Matrix()
                             ' The right page pivots on the centre of the canvas's right half.
                             mRotateRight.RotateAt(CSng(aPage.EditRotation_Right / 10), New Point(CInt(bmpTemp.Width * 3 / 4), CInt(bmpTemp.Height / 2)))
-                            mRotateRight.Translate(CSng(aPage.EditHorizontalOffset_Right), CSng(aPage.EditVerticalOffset_Right))
-                            Dim dFaktorRight As Double = (CDbl(aPage.EditScale_Right + 100) / 100)
+                            mRotateRight.Translate(aPage.EditHorizontalOffset_Right, aPage.EditVerticalOffset_Right)
+                            Dim dFaktorRight As Double = (aPage.EditScale_Right + 100) / 100
                             mRotateRight.Scale(CSng(dFaktorRight), CSng(dFaktorRight))
                             g2.Transform = mRotateRight
                             g2.DrawImage(bmpRight, rectRight, bmpRight.GetBounds(GraphicsUnit.Pixel), GraphicsUnit.Pixel)
@@ -543,8 +540,8 @@ Partial Public Class Form1
                     Dim mRotateLeft As New Drawing2D.Matrix()
                     ' The rotation pivot is half the page's full size, in canvas coordinates.
                     mRotateLeft.RotateAt(CSng(aPage.EditRotation_Left / 10), New Point(CInt(aPage.FullWidthLeft / 2), CInt(aPage.FullHeightLeft / 2)))
-                    mRotateLeft.Translate(CSng(aPage.EditHorizontalOffset_Left), CSng(aPage.EditVerticalOffset_Left))
-                    Dim dFaktorLeft As Double = (CDbl(aPage.EditScale_Left + 100) / 100)
+                    mRotateLeft.Translate(aPage.EditHorizontalOffset_Left, aPage.EditVerticalOffset_Left)
+                    Dim dFaktorLeft As Double = (aPage.EditScale_Left + 100) / 100
                     mRotateLeft.Scale(CSng(dFaktorLeft), CSng(dFaktorLeft))
                     g2.Transform = mRotateLeft
                     g2.DrawImage(bmpLeft, rectDest, bmpLeft.GetBounds(GraphicsUnit.Pixel), GraphicsUnit.Pixel)
@@ -560,8 +557,8 @@ Partial Public Class Form1
                 Using g2 As Graphics = Graphics.FromImage(bmpSingle)
                     Dim mRotateRight As New Drawing2D.Matrix()
                     mRotateRight.RotateAt(CSng(aPage.EditRotation_Right / 10), New Point(CInt(aPage.FullWidthRight / 2), CInt(aPage.FullHeightRight / 2)))
-                    mRotateRight.Translate(CSng(aPage.EditHorizontalOffset_Right), CSng(aPage.EditVerticalOffset_Right))
-                    Dim dFaktorRight As Double = (CDbl(aPage.EditScale_Right + 100) / 100)
+                    mRotateRight.Translate(aPage.EditHorizontalOffset_Right, aPage.EditVerticalOffset_Right)
+                    Dim dFaktorRight As Double = (aPage.EditScale_Right + 100) / 100
                     mRotateRight.Scale(CSng(dFaktorRight), CSng(dFaktorRight))
                     g2.Transform = mRotateRight
                     g2.DrawImage(bmpRight, rectDest, bmpRight.GetBounds(GraphicsUnit.Pixel), GraphicsUnit.Pixel)

@@ -68,7 +68,7 @@ Partial Public Class Form1
             ' height. Example: box 1000x800, image 2000x1000 gives 950/2000 = 0.475, and 475 fits
             ' in 800, so the zoom is 47.5. Image 1000x2000 gives 0.95, but 1900 > 800, so it
             ' becomes 760/2000 = 0.38, which is 38.
-            Dim dblCurrentZoom As Double = (Me.ImageBox1.Width * 0.95) / CDbl(Me.ImageBox1.Image.Width)
+            Dim dblCurrentZoom As Double = (Me.ImageBox1.Width * 0.95) / Me.ImageBox1.Image.Width
             If (Me.ImageBox1.Image.Height * dblCurrentZoom) > Me.ImageBox1.Height Then
                 dblCurrentZoom = (Me.ImageBox1.Height * 0.95) / Me.ImageBox1.Image.Height
             End If
@@ -243,7 +243,7 @@ Partial Public Class Form1
     ''' </summary>
     Public Function ScaleImage(ByRef OldImage As System.Drawing.Image, ByVal TargetHeight As Integer, ByVal TargetWidth As Integer) As Image
 
-        Dim th As Integer = CType(TargetHeight, Integer)
+        Dim th As Integer = TargetHeight
         Dim tw As Integer = CType(th / OldImage.Height * OldImage.Width, Integer)
         If tw > TargetWidth Then
             tw = TargetWidth
