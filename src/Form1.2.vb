@@ -363,13 +363,13 @@ Partial Public Class Form1
             ElseIf RB_ScanRightPagesOnly.Checked Then
                 ' The same rule applies in right-only mode, checked against RightPageID. With
                 ' neither option checked, the selection stays.
-                Dim index2 As Integer
+                Dim index As Integer
                 If ListView1.SelectedIndices.Count > 0 Then
-                    index2 = ListView1.SelectedIndices(0)
-                    If index2 < ListView1.Items.Count - 1 Then
-                        If m_BookData.PagesList(index2 + 1).RightPageID.Length = 0 Then
+                    index = ListView1.SelectedIndices(0)
+                    If index < ListView1.Items.Count - 1 Then
+                        If m_BookData.PagesList(index + 1).RightPageID.Length = 0 Then
                             For iter As Integer = 0 To ListView1.Items.Count - 1
-                                If iter <> index2 + 1 Then
+                                If iter <> index + 1 Then
                                     ListView1.Items(iter).Selected = False
                                 Else
                                     ListView1.Items(iter).Selected = True

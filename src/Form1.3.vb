@@ -175,8 +175,8 @@ Partial Public Class Form1
     Private Function GetTimestamp() As String
         Dim dtCurr As DateTime = DateTime.Now
         Return String.Format("{0:0000}{1:00}{2:00}_{3:00}{4:00}{5:00}", _
-                                      dtCurr.Year, dtCurr.Month, dtCurr.Day, dtCurr.Hour, _
-                                      dtCurr.Minute, dtCurr.Second)
+                             dtCurr.Year, dtCurr.Month, dtCurr.Day, dtCurr.Hour, _
+                             dtCurr.Minute, dtCurr.Second)
     End Function
 
     ''' <summary>
